@@ -32,6 +32,7 @@ Public Class spicky
         Me.SerialPort.ReadTimeout = 3000
         ' ---
         AddHandler Me.SerialPort.DataReceived, AddressOf Me.DataReceivedHandler
+        AddHandler Me.Disposed, AddressOf Me.ClosePort
         ' A failed open is only reported, and the control is still created.
         Try
             Me.SerialPort.Open()
