@@ -12,11 +12,11 @@ Namespace Global.System.IO.Ports
         Public Parity As Parity
         Public Handshake As Handshake
         Public ReadTimeout As Integer = -1
+        Public Property IsOpen As Boolean
         Public Event DataReceived As SerialDataReceivedEventHandler
 
         Private ReadOnly PortName As String
         Private ReadOnly Buffer As New StringBuilder
-        Private IsOpen As Boolean
 
         Public Sub New(ByVal portName As String)
             Me.PortName = portName
@@ -59,6 +59,7 @@ Namespace Global.System.IO.Ports
         End Sub
 
         Public Sub DiscardInBuffer()
+            If Not IsOpen Then Throw New InvalidOperationException("The port is closed.")
             SyncLock Buffer
                 Buffer.Length = 0
             End SyncLock
