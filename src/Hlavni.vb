@@ -10,10 +10,12 @@ Public Class Hlavni
     End Sub
 
     ' Puts a new weighing screen on the stored port in place of the old one. A stored value that is
-    ' no number gives 0, which spicky reports itself.
+    ' no number gives 0, which spicky reports itself before it disposes itself; the window then keeps
+    ' only its menu, where Nastavení sets the port.
     Private Sub NovaVaha()
         If Spicky1 IsNot Nothing Then Spicky1.Dispose()
         Spicky1 = New spicky(CInt(Val(Konfigurace.getKonf("ComPort"))))
+        If Spicky1.IsDisposed Then Return
         Spicky1.Dock = DockStyle.Fill
         Me.Controls.Add(Spicky1)
         Spicky1.BringToFront()
