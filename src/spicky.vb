@@ -10,8 +10,8 @@ Public Class spicky
     Dim LastVal As Double = 0
     Dim arrVahy As New ArrayList
     Dim myReader As System.IO.StringReader
-    Dim mt1 As Integer = -1
-    Dim mt2, mt3 As Integer
+    Dim mt1 As Double = -1
+    Dim mt2, mt3 As Double
     Dim ml1, ml2, ml3 As Integer
     Dim tops As New ArrayList()
 
@@ -19,6 +19,7 @@ Public Class spicky
         If comPort > 0 = False Then
             MsgBox("Nebyl zadán povinný parametr.", MsgBoxStyle.Critical, "Váha")
             Me.Dispose()
+            Exit Sub
         End If
         Me.InitializeComponent()
         Me.PortNo = comPort
@@ -98,7 +99,7 @@ Public Class spicky
 
     Private Sub SaveData(ByVal pocetn As Integer, ByVal data As String, ByVal celkem As Double, ByVal stitek As String)
         Dim insertCommand As String
-        Dim conn As OleDbConnection
+        Dim conn As OleDbConnection = Nothing
         Dim comm As OleDbCommand
         Dim rowsAffected As Integer
 
@@ -122,11 +123,14 @@ Public Class spicky
             comm.Parameters.AddWithValue("@vdata", data)
             comm.Parameters.AddWithValue("@stitek", stitek)
             rowsAffected = comm.ExecuteNonQuery
-            conn.Close()
-            conn.Dispose()
 
         Catch ex As Exception
             MsgBox(ex.Message & vbCr & vbCr & Environment.StackTrace, MsgBoxStyle.Critical, "Chyba")
+        Finally
+            If conn IsNot Nothing Then
+                conn.Close()
+                conn.Dispose()
+            End If
         End Try
 
         ' Runs even when the insert failed, so the list is refreshed either way.
@@ -166,9 +170,11 @@ Public Class spicky
             minus.Enabled = False
 
             arrVahy = New ArrayList
+            tops = New ArrayList
 
-            ' Discards bytes buffered before the start, so they never enter arrVahy.
-            SerialPort.DiscardInBuffer()
+            ' Discards bytes buffered before the start, so they never enter arrVahy. A port that
+            ' failed to open has nothing to discard.
+            If SerialPort.IsOpen Then SerialPort.DiscardInBuffer()
             readData = True
         Else
             runbutt.Text = "Spustit vážení"
@@ -243,9 +249,8 @@ Public Class spicky
                                         Next
 
                                         If opust Then
-                                            ' tops is not cleared between runs, so peaks from
-                                            ' earlier weighings stay in it. Only its last onp
-                                            ' entries reach the ticket.
+                                            ' tops is cleared at the start of each run, so it
+                                            ' holds this weighing's peaks only.
                                             tops.Add(mt1)
                                         End If
                                         ' Resets the flag so each candidate is judged on its own.
@@ -417,7 +422,7 @@ Public Class spicky
             End If
             yPos = topMargin + (count2 * printFont.GetHeight(ev.Graphics))
 
-            ev.Graphics.DrawString(line, printFont, System.Drawing.Brushes.Black, leftMargin, yPos, New StringFormat())
+            ev.Graphics.DrawString(line, printFont, System.Drawing.Brushes.Black, leftMargin, yPos)
             ' Accumulates the height used so far. It is rounded to a whole number on each addition
             ' because the variable is an Integer.
             linesPerPage2 = linesPerPage2 + printFont.GetHeight(ev.Graphics)
@@ -428,6 +433,7 @@ Public Class spicky
                 Exit While
             End If
         End While
+        printFont.Dispose()
 
         ' Leaving the loop by height keeps the last drawn line in line, so another page is
         ' requested. If the text ends exactly at that point, the extra page is empty.
@@ -453,18 +459,22 @@ Public Class spicky
         objReader = My.Computer.FileSystem.OpenTextFileReader("1-1.txt")
 
         arrVahy = New ArrayList
+        tops = New ArrayList
 
         Dim receivedString As String
-        Do
-            receivedString = objReader.ReadLine()
-            If Not receivedString Is Nothing Then
-                Dim xx As String() = receivedString.Split(">")
-                ' upVaha stores values only while a run is active.
-                upVaha(xx(1))
-            End If
-        Loop While Not receivedString Is Nothing
+        Try
+            Do
+                receivedString = objReader.ReadLine()
+                If Not receivedString Is Nothing Then
+                    Dim xx As String() = receivedString.Split(">")
+                    ' upVaha stores values only while a run is active.
+                    upVaha(xx(1))
+                End If
+            Loop While Not receivedString Is Nothing
 
-        objReader.Close()
+        Finally
+            objReader.Close()
+        End Try
 
 
 
@@ -542,9 +552,11 @@ Public Class spicky
             Dim onp As Integer = pocetnaprav.Text
             ' Takes the newest onp peaks, newest first, as in runbutt_Click.
             For i As Integer = (tops.Count - 1) To (tops.Count - onp) Step -1
-                sprotok &= (CDbl(tops(i))).ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("cs-CZ")).PadLeft(17) & vbCrLf
-                sdata &= tops(i) & ";"
-                celkem += Double.Parse(tops(i))
+                If i >= 0 Then
+                    sprotok &= (CDbl(tops(i))).ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("cs-CZ")).PadLeft(17) & vbCrLf
+                    sdata &= tops(i) & ";"
+                    celkem += Double.Parse(tops(i))
+                End If
             Next
             sprotok &= vbCrLf & "Celkem:" & celkem.ToString("N3", System.Globalization.CultureInfo.CreateSpecificCulture("cs-CZ")).PadLeft(10) & vbCrLf & vbCrLf
 

@@ -106,6 +106,18 @@ Public Class Testy
         Dim radek = s.ListView1.Items.Cast(Of ListViewItem).Single
         Assert.Equal("2500;2000;", radek.SubItems(3).Text)
         Assert.Equal("4500", radek.SubItems(4).Text)
+
+        ' The next vehicle gives one peak, with a fraction, for two axles.
+        s.runbutt.PerformClick()
+        Vaz(s, 1, "100", "1250.5", "300", "50")
+        s.runbutt.PerformClick()
+        Assert.Contains("Celkem:" & 1250.5.ToString("N3", cs).PadLeft(10), s.protocol.Text)
+        Assert.Equal(1250.5.ToString(cs) & ";", s.ListView1.Items(0).SubItems(3).Text)
+
+        ' A port that is not open: the run starts all the same.
+        s.SerialPort.Close()
+        s.runbutt.PerformClick()
+        Assert.Equal("Ukončit", s.runbutt.Text)
     End Sub
 
     <Fact>
