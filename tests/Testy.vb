@@ -85,9 +85,7 @@ Public Class Testy
         Dim nova = frm.Spicky1
         Assert.True(stara.IsDisposed)
         Assert.Throws(Of InvalidOperationException)(Function() stara.SerialPort.ReadLine())
-        Console.WriteLine("DBG " & Konfigurace.getKonf("ComPort") & " " & frm.Enabled & " " & nova.CanSelect & " " & nova.runbutt.CanSelect & " " & frm.Controls.Contains(nova) & " " & nova.IsHandleCreated)
         nova.runbutt.PerformClick()
-        Console.WriteLine("DBG " & nova.runbutt.Text)
         Vaz(nova, 2, "340")
         Assert.StartsWith("+340kg", nova.vaha.Text)
     End Sub
