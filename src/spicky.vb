@@ -138,7 +138,7 @@ Public Class spicky
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles minus.Click
+    Private Sub minus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles minus.Click
         '-
         Dim pc As Integer = CInt(pocetnaprav.Text)
         ' Keeps the axle count at 2 or more.
@@ -149,7 +149,7 @@ Public Class spicky
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles plus.Click
+    Private Sub plus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles plus.Click
         '+
         Dim pc As Integer = CInt(pocetnaprav.Text)
         ' Keeps the axle count at 99 or less.
@@ -382,7 +382,7 @@ Public Class spicky
         Next i
     End Function
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         '- print
         Dim MsgRes As DialogResult
 
@@ -452,7 +452,7 @@ Public Class spicky
     End Sub
 
 
-    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim objReader As System.IO.StreamReader
         ' The path is relative to the current working directory. Every line must contain '>', and
         ' the part after the first '>' is treated as a scale line.
