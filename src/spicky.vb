@@ -54,10 +54,6 @@ Public Class spicky
         Dim myResultSet As OleDbDataReader
         Dim myA As New ArrayList
         Dim lvitems As ListViewItem
-        Dim lela As Integer
-        Dim lelo As DateTime
-        Dim lelu As Integer
-        Dim lelb As Double
         Try
             conn.Open()
             Try
@@ -67,15 +63,11 @@ Public Class spicky
                     ' mismatch or a null value ends the read in the inner Catch. Because the list
                     ' is cleared only after all rows are read, the old list then stays on screen.
                     Dim ites(4) As String
-                    lela = myResultSet.GetInt32(0)
-                    ites(0) = lela.ToString
-                    lelo = myResultSet.GetDateTime(1)
-                    ites(1) = lelo.ToString
-                    lelu = myResultSet.GetInt32(2)
-                    ites(2) = lelu.ToString
+                    ites(0) = myResultSet.GetInt32(0).ToString
+                    ites(1) = myResultSet.GetDateTime(1).ToString
+                    ites(2) = myResultSet.GetInt32(2).ToString
                     ites(3) = myResultSet.GetString(3)
-                    lelb = myResultSet.GetDouble(4)
-                    ites(4) = lelb.ToString
+                    ites(4) = myResultSet.GetDouble(4).ToString
                     lvitems = New ListViewItem(ites)
                     myA.Add(lvitems)
                 End While
