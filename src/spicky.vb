@@ -16,7 +16,7 @@ Public Class spicky
     Dim tops As New ArrayList()
 
     Public Sub New(ByVal comPort As Integer)
-        If comPort > 0 = False Then
+        If comPort <= 0 Then
             MsgBox("Nebyl zadán povinný parametr.", MsgBoxStyle.Critical, "Váha")
             Me.Dispose()
             Exit Sub
@@ -318,7 +318,7 @@ Public Class spicky
         Try
             ' Waits up to ReadTimeout for a full line. A timeout or any other error drops the line
             ' silently.
-            varString = CType(sp.ReadLine, String)
+            varString = sp.ReadLine
 
             ' DataReceived runs off the UI thread, so upVaha is invoked on the control's thread.
             ' Invoke waits until it finishes.
@@ -341,7 +341,7 @@ Public Class spicky
                 Try
 
 
-                    y = RemoveAplhaChars(y)
+                    y = RemoveAlphaChars(y)
                     ' Parses with the current culture. "12.340" becomes "12,340", which is 12.34
                     ' only where ',' is the decimal separator.
                     val = Double.Parse(y.Replace(".", ","))
@@ -360,17 +360,16 @@ Public Class spicky
         End If
     End Sub
 
-    Private Function RemoveAplhaChars(ByVal str As String) As String
-        RemoveAplhaChars = ""
+    Private Function RemoveAlphaChars(ByVal str As String) As String
         ' Uppercases first so that removing codes 65 to 90 (A to Z) strips all ASCII letters.
         ' Digits, '.', '-' and non-ASCII letters remain.
-        RemoveAplhaChars = str.ToUpper
-        RemoveAplhaChars = RemoveAplhaChars.Replace(" ", "")
-        RemoveAplhaChars = RemoveAplhaChars.Replace(",", "")
+        RemoveAlphaChars = str.ToUpper
+        RemoveAlphaChars = RemoveAlphaChars.Replace(" ", "")
+        RemoveAlphaChars = RemoveAlphaChars.Replace(",", "")
 
         Dim i As Integer
         For i = 65 To 90
-            RemoveAplhaChars = RemoveAplhaChars.Replace(Chr(i), "")
+            RemoveAlphaChars = RemoveAlphaChars.Replace(Chr(i), "")
         Next i
     End Function
 
