@@ -394,15 +394,11 @@ Public Class spicky
         Dim leftMargin As Single = ev.MarginBounds.Left
         Dim line As String = Nothing
         Dim printFont As Font = New Font("Lucida Console", 10)
-        Dim linesPerPage2 As Integer
-        linesPerPage2 = 0
+        Dim heightUsed As Integer
         ' Margins are overwritten, so drawing starts at the page origin.
         leftMargin = 0
         topMargin = 0
-        line = Nothing
-        Dim count2 As Integer
-
-        count2 = 0
+        Dim count As Integer
 
         ' Print each line of the file.
         While True
@@ -411,16 +407,16 @@ Public Class spicky
             If line Is Nothing Then
                 Exit While
             End If
-            yPos = topMargin + (count2 * printFont.GetHeight(ev.Graphics))
+            yPos = topMargin + (count * printFont.GetHeight(ev.Graphics))
 
             ev.Graphics.DrawString(line, printFont, System.Drawing.Brushes.Black, leftMargin, yPos)
             ' Accumulates the height used so far. It is rounded to a whole number on each addition
             ' because the variable is an Integer.
-            linesPerPage2 = linesPerPage2 + printFont.GetHeight(ev.Graphics)
-            count2 = count2 + 1
+            heightUsed = heightUsed + printFont.GetHeight(ev.Graphics)
+            count = count + 1
 
             ' Stops before the next line would pass MarginBounds.Height.
-            If (ev.MarginBounds.Height < linesPerPage2 + printFont.GetHeight(ev.Graphics)) Then
+            If (ev.MarginBounds.Height < heightUsed + printFont.GetHeight(ev.Graphics)) Then
                 Exit While
             End If
         End While
