@@ -1,4 +1,3 @@
-Imports System.IO.Ports
 Partial Friend Class tools
 
     ''' <summary>
